@@ -48,7 +48,7 @@ Module Query
     End Property
     Private ReadOnly Property StoreUrl() As String
         Get
-            Return "https://store.fenroTix.net"
+            Return My.Settings.StoreUrl
         End Get
     End Property
 #End Region

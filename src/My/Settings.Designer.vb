@@ -43,6 +43,15 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://store.fenroTix.net")> _
+        Public ReadOnly Property StoreUrl() As String
+            Get
+                Return CType(Me("StoreUrl"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 
