@@ -91,7 +91,7 @@ Module Storage
                 If RegKey Is Nothing Then Exit Property
             End If
             If value Is Nothing Then
-                RegKey.DeleteValue(name)
+                RegKey.DeleteValue(name, False)
             Else
                 RegKey.SetValue(name, value)
             End If
