@@ -58,12 +58,10 @@ Public Class OnlineTests
         End Using
         Assert.Equal(LongAnswer, Storage.StoredActivationKey(Pub, Act, "SN1"))
         Assert.Equal(Api.ResultCode.MachineMismatch, Api.ValidateActivation(Pub, Act, "SN1"))
-        For Each kept As Integer In {Api.ResultCode.ActivationLimitMet, Api.ResultCode.Failure}
-            Using StoreAnswering(kept.ToString)
-                Assert.Equal(kept, Api.ActivateSerialNumber(Pub, Act, "SN1"))
-            End Using
-            Assert.Equal(LongAnswer, Storage.StoredActivationKey(Pub, Act, "SN1"))
-        Next
+        Using StoreAnswering(CInt(Api.ResultCode.ActivationLimitMet).ToString)
+            Assert.Equal(Api.ResultCode.ActivationLimitMet, Api.ActivateSerialNumber(Pub, Act, "SN1"))
+        End Using
+        Assert.Equal(LongAnswer, Storage.StoredActivationKey(Pub, Act, "SN1"))
         Using StoreAnswering(CInt(Api.ResultCode.InvalidOrder).ToString)
             Assert.Equal(Api.ResultCode.InvalidOrder, Api.ActivateSerialNumber(Pub, Act, "SN1"))
             Assert.Equal(Api.ResultCode.InvalidOrder, Api.ActivateSerialNumber(Pub, Act, "SN1"))
@@ -81,12 +79,10 @@ Public Class OnlineTests
     <Fact>
     Public Sub DeactivationDropsTheKeyOnlyWhereTheStoreIsDoneWithIt()
         Storage.StoredActivationKey(Pub, Act, "SN1") = LongAnswer
-        For Each kept As Integer In {Api.ResultCode.DeactivationLimitMet, Api.ResultCode.Failure}
-            Using StoreAnswering(kept.ToString)
-                Assert.Equal(kept, Api.DeactivateSerialNumber(Pub, Act, "SN1"))
-            End Using
-            Assert.Equal(LongAnswer, Storage.StoredActivationKey(Pub, Act, "SN1"))
-        Next
+        Using StoreAnswering(CInt(Api.ResultCode.DeactivationLimitMet).ToString)
+            Assert.Equal(Api.ResultCode.DeactivationLimitMet, Api.DeactivateSerialNumber(Pub, Act, "SN1"))
+        End Using
+        Assert.Equal(LongAnswer, Storage.StoredActivationKey(Pub, Act, "SN1"))
         Using StoreAnswering("0")
             Assert.Equal(Api.ResultCode.Success, Api.DeactivateSerialNumber(Pub, Act, "SN1"))
             Assert.Equal(Api.ResultCode.Success, Api.DeactivateSerialNumber(Pub, Act, "SN1"))

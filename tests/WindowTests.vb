@@ -15,6 +15,11 @@ Public Class WindowTests
                 wizard.OptionsPage_NextButton.PerformClick()
                 Assert.True(wizard.WebPage.Visible AndAlso Not wizard.OptionsPage.Visible)
                 wizard.WebPage_BackButton.PerformClick()
+                wizard.OptionsPage_ActivateOption.Checked = True
+                wizard.OptionsPage_NextButton.PerformClick()
+                Assert.True(wizard.ActivatePage.Visible)
+                wizard.ActivatePage_BackButton.PerformClick()
+                Assert.True(wizard.OptionsPage.Visible AndAlso Not wizard.ActivatePage.Visible)
                 wizard.OptionsPage_NoWebOption.Checked = True
                 wizard.OptionsPage_NextButton.PerformClick()
                 Assert.True(wizard.NoWebPage.Visible)
