@@ -13,7 +13,15 @@ Module Helpers
             thread.IsBackground = True
             thread.Start()
             _standIn = "http://127.0.0.1:" & port
-            Threading.Thread.Sleep(500)
+            For tries As Integer = 1 To 50 ' until the stand-in listens, five seconds at most
+                Try
+                    Using New Net.Sockets.TcpClient("127.0.0.1", port)
+                    End Using
+                    Exit For
+                Catch ex As Net.Sockets.SocketException
+                    Threading.Thread.Sleep(100)
+                End Try
+            Next
         End If
         Global.peldaZo.EWS.My.MySettings.Default("StoreUrl") = _standIn
     End Sub
