@@ -35,7 +35,7 @@ Module Xml
 
         Public Sub Tag(ByVal name As String, ByVal value As String)
             If IsBlank(value) Then Exit Sub
-            _content.Append(String.Format("<{0}>{1}</{0}>", name, value))
+            _content.Append(String.Format("<{0}>{1}</{0}>", name, System.Security.SecurityElement.Escape(value)))
         End Sub
         Public Sub TagOpen(ByVal name As String)
             _content.Append(String.Format("<{0}>", name))

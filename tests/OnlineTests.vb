@@ -49,6 +49,8 @@ Public Class OnlineTests
         Assert.Equal(-1, store.Purchase())
         Assert.Equal("", store.Result)
         Assert.Equal("<_CartItem0.SkuRefNum>SKU1</_CartItem0.SkuRefNum><storeID>NOSTORE</storeID>", store.PrefillXml)
+        store("_Shopper.Company") = "Smith & Sons <Ltd>"
+        Assert.Contains("<_Shopper.Company>Smith &amp; Sons &lt;Ltd&gt;</_Shopper.Company>", store.PrefillXml)
     End Sub
 
     <Fact>
