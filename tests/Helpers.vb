@@ -2,6 +2,9 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Module Helpers
+    ' The publisher and activation that every test keeps its keys under.
+    Public Const Pub As String = "TESTPUB"
+    Public Const Act As String = "TESTACT"
     Private _standIn As String
 
     ''' <summary>Points the library at the store's stand-in from stubs/, started once in this process.</summary>

@@ -1,7 +1,5 @@
 ' Jobs that need no store: storage, the checks of serials and stored keys, and the XML reader.
 Public Class OfflineTests
-    Private Const Pub As String = "TESTPUB"
-    Private Const Act As String = "TESTACT"
 
     Public Sub New()
         Api.RemoveLocalActivationKey(Pub, Act, "SN1")

@@ -1,8 +1,6 @@
 ' Jobs that talk to the store: against its stand-in, and against answers of the test's own for
 ' the branches that the stand-in never takes.
 Public Class OnlineTests
-    Private Const Pub As String = "TESTPUB"
-    Private Const Act As String = "TESTACT"
     Private Const LongAnswer As String = "AAAA-BBBB-CCCC-DDDD-EEEE 0001-0000-0000-0000-0000"
 
     Public Sub New()

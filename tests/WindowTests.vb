@@ -1,7 +1,5 @@
 ' Jobs that open windows: they need a display (run under xvfb-run).
 Public Class WindowTests
-    Private Const Pub As String = "TESTPUB"
-    Private Const Act As String = "TESTACT"
 
     <Fact>
     Public Sub ActivationWizardWalksItsPagesAndRefusesAnEmptyKey()
