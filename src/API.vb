@@ -71,7 +71,7 @@ Public Module Api
             Return ResultCode.Success
         End If
 
-        Dim result As Integer = General.AsNumber(response, -1)
+        Dim result As Integer = General.AsNumber(response, ResultCode.Failure)
         Select Case result
             ' These codes mean the serial can never activate again, so any key stored earlier for
             ' it is dropped.

@@ -5,10 +5,10 @@ Friend Class ActivateWizard
     Private _activationID As String = String.Empty
     Private _serialNumber As String = String.Empty
     ''' <summary>
-    ''' -3 remains if the wizard closes without an activation attempt. After a failed attempt it
-    ''' holds the non-positive value ValidateActivation returned.
+    ''' UserCancelled remains if the wizard closes without an activation attempt. After a failed
+    ''' attempt it holds the non-positive value ValidateActivation returned.
     ''' </summary>
-    Private _result As Integer = -3
+    Private _result As Integer = Api.ResultCode.UserCancelled
     Private _installationID As String = String.Empty
 
     ''' <summary>
@@ -162,11 +162,11 @@ Friend Class ActivateWizard
         _result = Validation.ValidateActivation(_serialNumber, _publisherID, _activationID, key)
 
         ' Only a positive result counts as valid; the key is stored and Result is then reported as
-        ' 0.
+        ' Success.
         If _result > 0 Then
             Storage.StoredActivationKey(_publisherID, _activationID, _serialNumber) = key
 
-            _result = 0
+            _result = Api.ResultCode.Success
 
             Me.Close()
         Else

@@ -39,7 +39,7 @@ Module Query
         Return response
     End Function
     Public Function StoreResult(ByVal query As String) As Integer
-        Return AsNumber(StoreResponse(query), -1)
+        Return AsNumber(StoreResponse(query), Api.ResultCode.Failure)
     End Function
     Public ReadOnly Property StoreQuery(ByVal query As String) As String
         Get

@@ -25,7 +25,7 @@ Public Class WebStore
         'ensure the store is valid
         Dim xml As String = StoreResponse(Me.Query("dimension"))
         Dim publisherID As String = XmlReader(xml, "PublisherID")
-        If IsBlank(publisherID) Then Return -1
+        If IsBlank(publisherID) Then Return Api.ResultCode.Failure
         'setup Wizard
         If _prefill.Count > 0 Then
             'add the local machine ID (not available to web script) to the prefill list
@@ -36,7 +36,7 @@ Public Class WebStore
         Wizard.Height = AsNumber(XmlReader(xml, "Height")) + Wizard.Height - Wizard.Browser.Height
         'get purchase XML
         Wizard.ShowDialog()
-        If IsBlank(Wizard.Result) Then Return -1
+        If IsBlank(Wizard.Result) Then Return Api.ResultCode.Failure
         'parse XML for any serial numbers and store the numbers
         _result = Wizard.Result
         Dim itemCount As Integer = AsNumber(XmlReader(_result, "OrderItems.ItemCount"))
@@ -51,7 +51,7 @@ Public Class WebStore
         If pSerial <> Nothing Then
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\CyvoZa", "Key", pSerial)
         End If
-        Return 0
+        Return Api.ResultCode.Success
     End Function
     ''' <summary>
     ''' Checks for a product update using information stored in the registry when the buyer purchased the software.
@@ -79,21 +79,21 @@ Public Class WebStore
         upgrade = String.Empty
         result = Api.SilentCheckForUpdate(Me.StoreID, skuRefNum, description, upgrade, Nothing)
         Select Case result
-            Case 0  '---- optional update available
+            Case Api.ResultCode.Success  '---- optional update available
                 Select Case MessageBox.Show(description, "Question", MessageBoxButtons.YesNo)
                     Case Windows.Forms.DialogResult.Yes
                         Me("_CartItem0.SkuRefNum") = upgrade
                         Me("_CartItem0.Quantity") = "1"
                         result = Purchase()
                     Case Else
-                        result = -3
+                        result = Api.ResultCode.UserCancelled
                 End Select
-            Case -4 '---- no update available -- eligible for upgrade pricing
+            Case Api.ResultCode.NoUpdateAvailable '---- no update available -- eligible for upgrade pricing
                 MessageBox.Show(description, "Note")
-            Case -3, -1 '---- error happened
-                result = -1
+            Case Api.ResultCode.UserCancelled, Api.ResultCode.Failure '---- error happened
+                result = Api.ResultCode.Failure
             Case Else
-                result = -1
+                result = Api.ResultCode.Failure
         End Select
         Return result
     End Function
