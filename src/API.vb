@@ -184,11 +184,11 @@ Public Module Api
     End Function
 
     Public Function ManualActivateSerialNumber(ByVal publisherID As String, ByVal activationID As String, ByVal serialNumber As String) As Integer
-        Dim frmActive As New ActivateWizard(publisherID, activationID, serialNumber)
+        Dim wizard As New ActivateWizard(publisherID, activationID, serialNumber)
         ' ShowDialog blocks until the wizard closes, so Result is final when it is read.
-        frmActive.ShowDialog()
+        wizard.ShowDialog()
 
-        Return frmActive.Result
+        Return wizard.Result
 
     End Function
 
@@ -196,11 +196,11 @@ Public Module Api
     ''' Every positive validation result becomes 1. Zero and error codes pass through unchanged.
     ''' </summary>
     Public Function ValidateActivation(ByVal publisherID As String, ByVal activationID As String, ByVal serialNumber As String) As Integer
-        Dim activationKey As Integer = DateActivation(publisherID, activationID, serialNumber)
-        If activationKey > 0 Then
+        Dim result As Integer = DateActivation(publisherID, activationID, serialNumber)
+        If result > 0 Then
             Return 1
         End If
-        Return activationKey
+        Return result
     End Function
 
     ''' <summary>

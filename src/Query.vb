@@ -16,10 +16,10 @@ Module Query
                 With request
                     .Method = Net.WebRequestMethods.Http.Post
                     .ContentType = "application/x-www-form-urlencoded"
-                    Dim list As Byte() = System.Text.Encoding.UTF8.GetBytes(post)
-                    .ContentLength = list.Length
+                    Dim bytes As Byte() = System.Text.Encoding.UTF8.GetBytes(post)
+                    .ContentLength = bytes.Length
                     stream = .GetRequestStream
-                    stream.Write(list, 0, list.Length)
+                    stream.Write(bytes, 0, bytes.Length)
                 End With
             End If
             web = request.GetResponse
