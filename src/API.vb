@@ -132,8 +132,7 @@ Public Module Api
     ''' </summary>
     Public Function DeactivateOnlineActKey(ByVal publisherID As String, ByVal activationID As String, ByVal serialNumber As String, ByVal machineID As String) As Integer
         Dim request As String = String.Format("do=deactivate&pubid={0}&actid={1}&sn={2}&key={3}", publisherID, activationID, serialNumber, machineID)
-        Dim result As Integer = Query.StoreResult(request)
-        Return result
+        Return Query.StoreResult(request)
     End Function
 
     Public Function Purchase(ByVal storeID As String, Optional ByVal skuRefNum As String = "", Optional ByVal previewCertificate As String = "", Optional ByVal layoutCertificate As String = "", Optional ByVal trackingID As String = "", Optional ByVal affiliateID As String = "", Optional ByVal couponID As String = "", Optional ByVal activationID As String = "", Optional ByVal extraData As String = "") As Integer

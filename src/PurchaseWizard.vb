@@ -31,7 +31,7 @@ Partial Friend Class PurchaseWizard
 
     Private Sub Wizard_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         _result = String.Empty
-        Me.Text = String.Format("Connecting ...")
+        Me.Text = "Connecting ..."
         If IsBlank(_post) Then
             Browser.Navigate(_query)
         Else

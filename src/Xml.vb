@@ -9,20 +9,14 @@ Module Xml
         Dim index As Integer
         Dim matches As MatchCollection = _nameFinder.Matches(tagPath)
         If matches.Count = 0 Then Return String.Empty
-        Dim more As String
-        Dim name As String = Nothing
-        more = Nothing
-        index = 0
+        Dim more As String = Nothing
         Dim found As Match = matches(0)
-        name = found.Groups("name").Captures(0).Value
+        Dim name As String = found.Groups("name").Captures(0).Value
         Dim indexCaptures As CaptureCollection = found.Groups("index").Captures
         If indexCaptures.Count > 0 Then index = Integer.Parse(indexCaptures(0).Value)
         If index < 0 Then index = 0
-        indexCaptures = Nothing
         Dim moreCaptures As CaptureCollection = found.Groups("more").Captures
         If moreCaptures.Count > 0 Then more = moreCaptures(0).Value
-        moreCaptures = Nothing
-        found = Nothing
         matches = Regex.Matches(xml, String.Format(_tagFormat, name), RegexOptions.IgnoreCase Or RegexOptions.Singleline)
         If index >= matches.Count Then Return String.Empty
         xml = matches(index).Groups("content").Captures(0).Value
